@@ -1,0 +1,57 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents rd23 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd22 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd21 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd20 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd19 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd18 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd17 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd16 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd15 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd14 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd13 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd12 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd11 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd10 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd09 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd08 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd07 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd06 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd05 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd04 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd03 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd02 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd01 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd31 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd30 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd29 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd28 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd27 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd26 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd25 As System.Windows.Forms.RadioButton
+    Friend WithEvents rd24 As System.Windows.Forms.RadioButton
+    Friend WithEvents lvMrG As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader15 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader17 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader18 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents lvPdG As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader12 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader13 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader14 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtDetail As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents ヘルプの表示ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SmartBackupについてToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 一般GToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 定期バックアップの設定BToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents リアルタイム同期の設定MToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 終了QToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ライセンス登録ToolStripMenuItem As ToolStripMenuItem
+End Class
