@@ -399,20 +399,26 @@ Partial Public Class frmMain
                 Case "WEEKLY"
                     rdWeekly.Checked = True
 
-                    ' Only the first day found in this order is ticked, even if OPT names several.
+                    ' Each day that OPT names is ticked.
                     If InStr(str02Int, "SUN") > 0 Then
                         ckSun.Checked = True
-                    ElseIf InStr(str02Int, "MON") > 0 Then
+                    End If
+                    If InStr(str02Int, "MON") > 0 Then
                         ckMon.Checked = True
-                    ElseIf InStr(str02Int, "TUE") > 0 Then
+                    End If
+                    If InStr(str02Int, "TUE") > 0 Then
                         ckTue.Checked = True
-                    ElseIf InStr(str02Int, "WED") > 0 Then
+                    End If
+                    If InStr(str02Int, "WED") > 0 Then
                         ckWed.Checked = True
-                    ElseIf InStr(str02Int, "THU") > 0 Then
+                    End If
+                    If InStr(str02Int, "THU") > 0 Then
                         ckThu.Checked = True
-                    ElseIf InStr(str02Int, "FRI") > 0 Then
+                    End If
+                    If InStr(str02Int, "FRI") > 0 Then
                         ckFri.Checked = True
-                    ElseIf InStr(str02Int, "SAT") > 0 Then
+                    End If
+                    If InStr(str02Int, "SAT") > 0 Then
                         ckSat.Checked = True
                     End If
 
