@@ -30,7 +30,6 @@ Namespace Global.System.Data.OleDb
     Public Class OleDbCommand
         Friend ReadOnly Sqlite As Mono.Data.Sqlite.SqliteCommand
         Public ReadOnly Property Parameters As OleDbParameterCollection
-        Private strCommandText As String
 
         Friend Sub New(ByVal command As Mono.Data.Sqlite.SqliteCommand)
             Sqlite = command
@@ -38,19 +37,14 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         ''' <summary>
-        ''' In Jet SQL True is -1. Outside quoted text, True and False are written as -1 and 0, so
-        ''' a row stored with True and one stored with CInt(True) compare alike.
+        ''' In Jet SQL True is -1, where SQLite reads 1. Outside quoted text True is written as -1,
+        ''' so a row stored with True and one stored with CInt(True) compare alike.
         ''' </summary>
-        Public Property CommandText As String
-            Get
-                Return strCommandText
-            End Get
+        Public WriteOnly Property CommandText As String
             Set(value As String)
-                strCommandText = value
                 Dim parts() As String = value.Split("'"c)
                 For i As Integer = 0 To parts.Length - 1 Step 2
                     parts(i) = Text.RegularExpressions.Regex.Replace(parts(i), "\bTrue\b", "-1", Text.RegularExpressions.RegexOptions.IgnoreCase)
-                    parts(i) = Text.RegularExpressions.Regex.Replace(parts(i), "\bFalse\b", "0", Text.RegularExpressions.RegexOptions.IgnoreCase)
                 Next
                 Sqlite.CommandText = String.Join("'", parts)
             End Set

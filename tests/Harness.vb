@@ -7,7 +7,7 @@
 Public Module Harness
 
     ''' <summary>A fresh working folder, made the current one, with c:\sb laid out in it.</summary>
-    Public Function NewDataFolder() As String
+    Public Sub NewDataFolder()
         Dim sb As String = Path.Combine(Path.GetTempPath(), "sbtest-" & Guid.NewGuid().ToString("N"), "c:", "sb")
         Dim shipped As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sb")
         For Each name In {"pd", "mr"}
@@ -19,8 +19,7 @@ Public Module Harness
         For Each db In {"SBUD", "SBUL"}
             Query(db, File.ReadAllText(Path.Combine(shipped, "op", db & ".sql")))
         Next
-        Return sb
-    End Function
+    End Sub
 
     ''' <summary>Runs SQL on SBUD or SBUL of the current data folder.</summary>
     Public Function Query(db As String, sql As String, ParamArray values() As Object) As DataTable

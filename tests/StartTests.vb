@@ -5,23 +5,24 @@ Public Class StartTests
         NewDataFolder()
         MyProject.Forms.frmMain = Nothing
         Dim app As New Smart_Backup.My.MyApplication()
+        Dim shown As frmMain = Nothing
         Dim general As Boolean
         Dim closer As New Timer With {.Interval = 100}
         AddHandler closer.Tick,
             Sub()
-                Dim main = Application.OpenForms.OfType(Of frmMain)().FirstOrDefault()
-                If main IsNot Nothing AndAlso main.Visible AndAlso Application.OpenForms.Count = 1 Then
+                shown = Application.OpenForms.OfType(Of frmMain)().FirstOrDefault()
+                If shown IsNot Nothing AndAlso shown.Visible AndAlso Application.OpenForms.Count = 1 Then
                     closer.Stop()
-                    general = main.tabMain.SelectedTab Is main.tpGeneral AndAlso main.lvPdG.Visible AndAlso main.lvMrG.Visible
-                    main.終了QToolStripMenuItem.PerformClick()
+                    general = shown Is MyProject.Forms.frmMain AndAlso shown.tabMain.SelectedTab Is shown.tpGeneral AndAlso shown.lvPdG.Visible AndAlso shown.lvMrG.Visible
+                    shown.終了QToolStripMenuItem.PerformClick()
                 End If
             End Sub
         closer.Start()
-        Dim texts = Dialogs(Sub() app.Run(New String() {}), Sub(eula) Press(eula, "btnAgree"))
+        Dim texts = Dialogs(Sub() app.Run(New String() {}), AddressOf Agree)
 
         Assert.Equal({"使用許諾契約"}, texts)
         Assert.True(general)
-        Assert.False(MyProject.Forms.frmMain.Visible)
+        Assert.True(shown.IsDisposed)
         Assert.Equal(1, Query("SBUL", "SELECT * FROM SBU").Rows.Count)
     End Sub
 
