@@ -80,7 +80,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Sub About_shows_the_name_and_version_of_the_title_and_help_ships_beside_the_program()
+    Sub About_shows_the_name_and_version_of_the_title()
         Dim main = FirstStart()
         Dim product As String = Nothing
         Dim texts = Dialogs(Sub() main.SmartBackupについてToolStripMenuItem.PerformClick(),
@@ -90,7 +90,32 @@ Public Class StartTests
                             End Sub)
         Assert.Equal({"Smart Backupについて"}, texts)
         Assert.Equal(main.Text, product)
-        Assert.Equal("%PDF", File.ReadAllText(AppDomain.CurrentDomain.BaseDirectory & "/help.pdf").Substring(0, 4))
+        main.Close()
+    End Sub
+
+    <Fact>
+    Sub Help_hands_the_manual_beside_the_program_to_the_opener_and_the_program_stays_open()
+        Dim main = FirstStart()
+        Dim opener = Directory.CreateDirectory(Path.Combine(Environment.CurrentDirectory, "opener")).FullName
+        Dim opened = Path.Combine(opener, "opened")
+        File.WriteAllText(Path.Combine(opener, "xdg-open"), "#!/bin/sh" & vbLf & "printf '%s' ""$1"" > ""$0.tmp"" && mv ""$0.tmp"" """ & opened & """" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x """ & Path.Combine(opener, "xdg-open") & """").WaitForExit()
+        Dim search = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", opener & ":" & search)
+        Try
+            Dim texts = Dialogs(Sub() main.ヘルプの表示ToolStripMenuItem.PerformClick())
+            Assert.Empty(texts)
+        Finally
+            Environment.SetEnvironmentVariable("PATH", search)
+        End Try
+        For i = 1 To 100
+            If File.Exists(opened) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Dim manual = File.ReadAllText(opened)
+        Assert.Equal(Path.GetFullPath(AppDomain.CurrentDomain.BaseDirectory & "/help.pdf"), Path.GetFullPath(manual))
+        Assert.Equal("%PDF", File.ReadAllText(manual).Substring(0, 4))
+        Assert.True(main.Visible)
         main.Close()
     End Sub
 
