@@ -186,11 +186,8 @@ Partial Public Class frmMain
             ' first because this line replaces them with the whole command. The task has the same
             ' name as the batch file, e.g. pd6, and passes the bare number 6 to pd.vbs.
             strSche = "schtasks /create /tn " & idStr & " /tr """ & strAppPath & "\pd\pd.vbs " & idNum & """" & " " & strSche
-            Shell("cmd /c " & strSche, AppWinStyle.Hide)
-
-            ' Shell returns without waiting for cmd to finish, so this short pause gives the
-            ' create a head start before the task is run.
-            Thread.Sleep(100)
+            ' Shell waits for cmd to finish, so the task exists before it is run.
+            Shell("cmd /c " & strSche, AppWinStyle.Hide, True)
 
             ' This starts one run straight away instead of waiting for the first scheduled time.
             strSche = "schtasks /run /tn " & idStr
@@ -234,7 +231,8 @@ Partial Public Class frmMain
                 ' task is deleted and re-created under the same name because its schedule options
                 ' may have changed.
                 strDelSC = "schtasks /delete /tn pd" + idStr + " /F"
-                Shell("cmd /c " & strDelSC, AppWinStyle.Hide)
+                ' Shell waits for the delete to finish before the task is created again.
+                Shell("cmd /c " & strDelSC, AppWinStyle.Hide, True)
 
                 ' スケジュール登録
                 strSche = "schtasks /create /tn pd" + idStr + " /tr """ & strAppPath & "\pd\pd.vbs " & idStr & """" & " " & strSche

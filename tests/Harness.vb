@@ -93,18 +93,40 @@ Public Module Harness
     End Sub
 
     ''' <summary>
-    ''' Waits until the cmd stand-in has logged as many lines as expected after the first skip ones,
-    ''' then compares them in any order, since each Shell call runs on its own.
+    ''' Waits until the cmd stand-in has logged count lines after the first skip ones, and returns
+    ''' the lines after those.
     ''' </summary>
-    Public Sub AssertLogged(skip As Integer, ParamArray expected() As String)
+    Public Function Logged(skip As Integer, count As Integer) As String()
         Dim log = Path.Combine(Environment.CurrentDirectory, "c:", "sb", "cmd.log")
         Dim lines As String() = {}
         For i = 1 To 100
             If File.Exists(log) Then lines = File.ReadAllLines(log)
-            If lines.Length >= skip + expected.Length Then Exit For
+            If lines.Length >= skip + count Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Assert.Equal(expected.OrderBy(Function(x) x), lines.Skip(skip).OrderBy(Function(x) x))
+        Return lines.Skip(skip).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Compares the lines logged after the first skip ones with expected in any order, since each
+    ''' Shell call that does not wait runs on its own.
+    ''' </summary>
+    Public Sub AssertLogged(skip As Integer, ParamArray expected() As String)
+        Assert.Equal(expected.OrderBy(Function(x) x), Logged(skip, expected.Length).OrderBy(Function(x) x))
+    End Sub
+
+    ''' <summary>Runs action with a shell script of the given name and body first on PATH.</summary>
+    Public Sub OnPath(name As String, script As String, action As Action)
+        Dim folder = Directory.CreateDirectory(Path.Combine(Environment.CurrentDirectory, name & "-bin")).FullName
+        File.WriteAllText(Path.Combine(folder, name), "#!/bin/sh" & vbLf & script & vbLf)
+        Diagnostics.Process.Start("chmod", "+x """ & Path.Combine(folder, name) & """").WaitForExit()
+        Dim search = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", folder & ":" & search)
+        Try
+            action()
+        Finally
+            Environment.SetEnvironmentVariable("PATH", search)
+        End Try
     End Sub
 
 End Module

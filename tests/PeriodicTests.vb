@@ -78,7 +78,10 @@ Public Class PeriodicTests
         main.ckSun.Checked = True
         main.txtTime.Text = "22:00"
 
-        Assert.Equal({"ID = 1の定期バックアップを変更しました。"}, Dialogs(Sub() main.btnPeriMod.PerformClick()))
+        ' A task scheduler that is slow to delete: the task must be gone before it is made again.
+        OnPath("cmd", "case ""$*"" in *"" /delete ""*) sleep 1 ;; esac" & vbLf & "PATH=""${PATH#*:}"" exec cmd ""$@""",
+               Sub() Assert.Equal({"ID = 1の定期バックアップを変更しました。"}, Dialogs(Sub() main.btnPeriMod.PerformClick())))
+        Assert.Equal("/c schtasks /delete /tn pd1 /F", Logged(2, 2)(0))
         Assert.Equal("robocopy """ & src & """ """ & other & """ /E /R:3 /W:5 /XJD", File.ReadAllText(Path.Combine(sb, "pd", "pd1.bat")).TrimEnd())
         AssertLogged(2, "/c schtasks /delete /tn pd1 /F", "/c schtasks /create /tn pd1 /tr ""c:\sb\pd\pd.vbs 1"" /sc WEEKLY /d SUN /st 22:00")
         Assert.Equal({1L, True, src, other, "WEEKLY", "/sc WEEKLY /d SUN /st 22:00"}, Rows().Single().ItemArray)

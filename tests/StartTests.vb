@@ -96,18 +96,9 @@ Public Class StartTests
     <Fact>
     Sub Help_hands_the_manual_beside_the_program_to_the_opener_and_the_program_stays_open()
         Dim main = FirstStart()
-        Dim opener = Directory.CreateDirectory(Path.Combine(Environment.CurrentDirectory, "opener")).FullName
-        Dim opened = Path.Combine(opener, "opened")
-        File.WriteAllText(Path.Combine(opener, "xdg-open"), "#!/bin/sh" & vbLf & "printf '%s' ""$1"" > ""$0.tmp"" && mv ""$0.tmp"" """ & opened & """" & vbLf)
-        Diagnostics.Process.Start("chmod", "+x """ & Path.Combine(opener, "xdg-open") & """").WaitForExit()
-        Dim search = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", opener & ":" & search)
-        Try
-            Dim texts = Dialogs(Sub() main.ヘルプの表示ToolStripMenuItem.PerformClick())
-            Assert.Empty(texts)
-        Finally
-            Environment.SetEnvironmentVariable("PATH", search)
-        End Try
+        Dim opened = Path.Combine(Environment.CurrentDirectory, "opened")
+        OnPath("xdg-open", "printf '%s' ""$1"" > ""$0.tmp"" && mv ""$0.tmp"" """ & opened & """",
+               Sub() Assert.Empty(Dialogs(Sub() main.ヘルプの表示ToolStripMenuItem.PerformClick())))
         For i = 1 To 100
             If File.Exists(opened) Then Exit For
             Threading.Thread.Sleep(100)
