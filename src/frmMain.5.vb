@@ -272,8 +272,9 @@ Partial Public Class frmMain
                 blnState = False
                 strSheB = "schtasks /change /tn mr" & CStr(strID) & " /disable"
                 Shell("cmd /c " & strSheB, vbHide)
-                ' This ends every cmd.exe process on the machine, not only this mirror's batch.
-                strTask = "taskkill /im cmd.exe /f"
+                ' This ends only the cmd.exe that runs this mirror's mr<ID>.bat, found by its command
+                ' line. The filter's doubled backslashes keep it from matching this command's own cmd.
+                strTask = "powershell -NoProfile -Command ""Get-CimInstance Win32_Process -Filter \""Name='cmd.exe' AND CommandLine LIKE '%\\mr\\mr" & CStr(strID) & ".bat%'\"" | Invoke-CimMethod -MethodName Terminate"""
                 Shell("cmd /c " & strTask, vbHide)
                 MsgBox("リアルタイム同期を停止しました。", MsgBoxStyle.Information)
             Else

@@ -60,7 +60,10 @@ Public Class MirrorTests
         Add(src, dst)
         main.lvMr.Items(0).Selected = True
         Assert.Equal({"リアルタイム同期を停止しました。"}, Dialogs(Sub() main.btnMirrAct.PerformClick()))
-        AssertLogged(1, "/c schtasks /change /tn mr1 /disable", "/c taskkill /im cmd.exe /f")
+        Dim stopping = Logged(1, 2)
+        Assert.Contains("/c schtasks /change /tn mr1 /disable", stopping)
+        ' Only the cmd.exe that runs mr1.bat is ended, found by its command line.
+        Assert.Contains(stopping, Function(line) line.StartsWith("/c powershell ") AndAlso line.Contains("'%\\mr\\mr1.bat%'"))
         Assert.Equal("停止", main.lvMr.Items(0).SubItems(1).Text)
         main.一般GToolStripMenuItem.PerformClick()
         Assert.Equal(0, main.lvMrG.Items.Count)
