@@ -153,15 +153,15 @@ Partial Public Class frmMain
         Dim dtPeri As New DataTable
 
         ' 定期バックアップのテーブルを取得
-        strSQLPd.CommandText = "SELECT * FROM PERIOD"
+        strSQLPd.CommandText = "SELECT * FROM PERIOD ORDER BY PID"
         adpPd.Fill(dtPeri)
         If dtPeri.Rows.Count = 0 Then
             idInt = 0
             idNum = 1
         Else
             idInt = dtPeri.Rows.Count - 1
-            ' The new ID is one more than the PID of the last row returned. E.g. PIDs 1, 2, 5 give
-            ' 6, and an empty table starts at 1.
+            ' The new ID is one more than the highest PID. E.g. PIDs 1, 2, 5 give 6, and an empty
+            ' table starts at 1.
             idNum = dtPeri.Rows(idInt).Item("PID") + 1
         End If
         ' 新しいIDを定義

@@ -109,11 +109,11 @@ Partial Public Class frmMain
         Dim i, intName As Object
 
         dtMr = New DataTable
-        strSQLMr.CommandText = "SELECT * FROM MIRROR"
+        strSQLMr.CommandText = "SELECT * FROM MIRROR ORDER BY MID"
         adpMr.Fill(dtMr)
 
-        ' The new ID is the MID of the last row returned plus one, or 1 for an empty table. For
-        ' example, if rows come back as 1, 2, 5, the new ID is 6.
+        ' The new ID is the highest MID plus one, or 1 for an empty table. For example, if the
+        ' MIDs are 1, 2, 5, the new ID is 6.
         If dtMr.Rows.Count = 0 Then
             i = 0
             intName = 1
