@@ -318,7 +318,8 @@ Partial Public Class frmMain
             Else
                 stateInt = True
                 strSC = "schtasks /change /tn pd" + idStr + " /enable"
-                Shell("cmd /c " & strSC, AppWinStyle.Hide)
+                ' Shell waits for the enable to finish, so the task is enabled before it is run.
+                Shell("cmd /c " & strSC, AppWinStyle.Hide, True)
                 strSC = "schtasks /run /tn pd" + idStr
                 ' Resuming also starts one run at once, as adding does.
                 Shell("cmd /c " & strSC, AppWinStyle.Hide)

@@ -280,7 +280,8 @@ Partial Public Class frmMain
             Else
                 blnState = True
                 strSheB = "schtasks /change /tn mr" + CStr(strID) + " /enable"
-                Shell("cmd /c " & strSheB, vbHide)
+                ' Shell waits for the enable to finish, so the task is enabled before it is run.
+                Shell("cmd /c " & strSheB, vbHide, True)
                 ' Runs the task at once instead of waiting for the next minute.
                 strSheB = "schtasks /run /tn mr" + CStr(strID)
                 Shell("cmd /c " + strSheB, vbHide)
