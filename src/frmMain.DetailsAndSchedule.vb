@@ -10,118 +10,116 @@ Partial Public Class frmMain
         ' A new table is filled on each selection, so rows from an earlier job never mix in. It is
         ' disposed when the handler ends.
         Dim dtPd As New DataTable
-        Dim intIndex, intWord1, intWord2, c_ID, c_Src, c_Dst
-        Dim v_Type, v_Option, v_Week, c_Time
-        Dim v_str As Object = ""
-        Dim c_str As Object = ""
-        Dim s_str As Object = ""
+        Dim intIndex, intNum, lngLast, strPID, SRC, DST
+        Dim strType, strOpt, num
+        Dim strTime As Object = ""
+        Dim strTimeR As Object = ""
+        Dim strTimeS As Object = ""
 
         If lvPdG.SelectedItems.Count > 0 Then
             intIndex = lvPdG.SelectedItems.Item(0).Index
             lvItem = lvPdG.Items.Item(intIndex)
-            c_ID = lvItem.Text
-            strSQLPd.CommandText = "SELECT * FROM PERIOD WHERE PID = " & c_ID
+            strPID = lvItem.Text
+            strSQLPd.CommandText = "SELECT * FROM PERIOD WHERE PID = " & strPID
 
             adpPd.Fill(dtPd)
-            c_Src = dtPd.Rows(0)("SRC_P")
-            c_Dst = dtPd.Rows(0)("DST_P")
-            v_Type = dtPd.Rows(0)("TYPE")
-            v_Option = dtPd.Rows(0)("OPT")
+            SRC = dtPd.Rows(0)("SRC_P")
+            DST = dtPd.Rows(0)("DST_P")
+            strType = dtPd.Rows(0)("TYPE")
+            strOpt = dtPd.Rows(0)("OPT")
 
-            Select Case v_Type
+            Select Case strType
                 Case "MINUTE"
-                    c_str = "実行間隔"
+                    strTimeR = "実行間隔"
                     ' "/mo" plus 4 skips the switch and the space after it, and the value runs to
                     ' the end of the string. For "/sc MINUTE /mo 720": "/mo" is at 12, so the
                     ' start is 16; the length is 18, so 3 characters are taken and the result is
                     ' "720".
-                    intWord1 = InStr(v_Option, "/mo") + 4
-                    intWord2 = Len(v_Option)
-                    v_Week = Mid(v_Option, intWord1, intWord2 - intWord1 + 1)
+                    intNum = InStr(strOpt, "/mo") + 4
+                    lngLast = Len(strOpt)
+                    num = Mid(strOpt, intNum, lngLast - intNum + 1)
 
                     ' Only the seven intervals that blnSetSchedule can write get a label. Any
-                    ' other value leaves v_str empty, so the interval line shows blank.
-                    Select Case v_Week
+                    ' other value leaves strTime empty, so the interval line shows blank.
+                    Select Case num
                         Case 720
-                            v_str = "12時間毎"
+                            strTime = "12時間毎"
                         Case 360
-                            v_str = "6時間毎"
+                            strTime = "6時間毎"
                         Case 240
-                            v_str = "4時間毎"
+                            strTime = "4時間毎"
                         Case 120
-                            v_str = "2時間毎"
+                            strTime = "2時間毎"
                         Case 60
-                            v_str = "1時間毎"
+                            strTime = "1時間毎"
                         Case 30
-                            v_str = "30分毎"
+                            strTime = "30分毎"
                         Case 10
-                            v_str = "10分毎"
+                            strTime = "10分毎"
                     End Select
-                    txtDetail.Text = "バックアップID　 " & vbTab & ": " & c_ID & vbCrLf &
-                                  "コピー元         " & vbTab & ": " & c_Src & vbCrLf &
-                                  "コピー先         " & vbTab & ": " & c_Dst & vbCrLf &
-                                  "バックアップ種別 " & vbTab & ": " & c_str & vbCrLf &
-                                  "バックアップ間隔 " & vbTab & ": " & v_str
+                    txtDetail.Text = "バックアップID　 " & vbTab & ": " & strPID & vbCrLf &
+                                  "コピー元         " & vbTab & ": " & SRC & vbCrLf &
+                                  "コピー先         " & vbTab & ": " & DST & vbCrLf &
+                                  "バックアップ種別 " & vbTab & ": " & strTimeR & vbCrLf &
+                                  "バックアップ間隔 " & vbTab & ": " & strTime
                 Case "WEEKLY"
-                    c_str = "毎週"
+                    strTimeR = "毎週"
                     ' Days are tested in fixed Sunday-to-Saturday order, so the list always shows
-                    ' in that order whatever order is stored. v_str starts as "", which tells the
+                    ' in that order whatever order is stored. strTime starts as "", which tells the
                     ' first day found from the later days that get a comma.
-                    If InStr(v_Option, "SUN") > 0 Then
-                        v_str = "日曜日"
+                    If InStr(strOpt, "SUN") > 0 Then
+                        strTime = "日曜日"
                     End If
-                    If InStr(v_Option, "MON") > 0 Then
-                        If v_str = "" Then v_str = "月曜日" Else v_str &= ", 月曜日"
+                    If InStr(strOpt, "MON") > 0 Then
+                        If strTime = "" Then strTime = "月曜日" Else strTime &= ", 月曜日"
                     End If
-                    If InStr(v_Option, "TUE") > 0 Then
-                        If v_str = "" Then v_str = "火曜日" Else v_str &= ", 火曜日"
+                    If InStr(strOpt, "TUE") > 0 Then
+                        If strTime = "" Then strTime = "火曜日" Else strTime &= ", 火曜日"
                     End If
-                    If InStr(v_Option, "WED") > 0 Then
-                        If v_str = "" Then v_str = "水曜日" Else v_str &= ", 水曜日"
+                    If InStr(strOpt, "WED") > 0 Then
+                        If strTime = "" Then strTime = "水曜日" Else strTime &= ", 水曜日"
                     End If
-                    If InStr(v_Option, "THU") > 0 Then
-                        If v_str = "" Then v_str = "木曜日" Else v_str &= ", 木曜日"
+                    If InStr(strOpt, "THU") > 0 Then
+                        If strTime = "" Then strTime = "木曜日" Else strTime &= ", 木曜日"
                     End If
-                    If InStr(v_Option, "FRI") > 0 Then
-                        If v_str = "" Then v_str = "金曜日" Else v_str &= ", 金曜日"
+                    If InStr(strOpt, "FRI") > 0 Then
+                        If strTime = "" Then strTime = "金曜日" Else strTime &= ", 金曜日"
                     End If
-                    If InStr(v_Option, "SAT") > 0 Then
-                        If v_str = "" Then v_str = "土曜日" Else v_str &= ", 土曜日"
+                    If InStr(strOpt, "SAT") > 0 Then
+                        If strTime = "" Then strTime = "土曜日" Else strTime &= ", 土曜日"
                     End If
                     ' The time is read from after "/st " to the end, so "/st" must be the last
                     ' switch in the option. For "/sc WEEKLY /d MON,FRI /st 09:30" the result is
                     ' "09:30".
-                    intWord1 = InStr(v_Option, "/st") + 4
-                    intWord2 = Len(v_Option)
-                    c_Time = Mid(v_Option, intWord1, intWord2 - intWord1 + 1)
-                    s_str = c_Time
-                    txtDetail.Text = "バックアップID 　" & vbTab & ": " & c_ID & vbCrLf &
-                                  "コピー元         " & vbTab & ": " & c_Src & vbCrLf &
-                                  "コピー先         " & vbTab & ": " & c_Dst & vbCrLf &
-                                  "バックアップ種別 " & vbTab & ": " & c_str & vbCrLf &
-                                  "実行曜日 　　　　" & vbTab & ": " & v_str & vbCrLf &
-                                  "実行時刻　　　　 " & vbTab & ": " & s_str
+                    intNum = InStr(strOpt, "/st") + 4
+                    lngLast = Len(strOpt)
+                    strTimeS = Mid(strOpt, intNum, lngLast - intNum + 1)
+                    txtDetail.Text = "バックアップID 　" & vbTab & ": " & strPID & vbCrLf &
+                                  "コピー元         " & vbTab & ": " & SRC & vbCrLf &
+                                  "コピー先         " & vbTab & ": " & DST & vbCrLf &
+                                  "バックアップ種別 " & vbTab & ": " & strTimeR & vbCrLf &
+                                  "実行曜日 　　　　" & vbTab & ": " & strTime & vbCrLf &
+                                  "実行時刻　　　　 " & vbTab & ": " & strTimeS
 
                 Case "MONTHLY"
-                    c_str = "毎月"
+                    strTimeR = "毎月"
                     ' The day sits between "/d " and " /st", so "/d" plus 3 skips the switch and
                     ' its space, and the end is found by searching " /st" with its leading space.
                     ' For "/sc MONTHLY /d 15 /st 02:00": "/d" is at 13, so the start is 16; " /st"
                     ' is at 18, so the length is 2 and the day is "15".
-                    intWord1 = InStr(v_Option, "/d") + 3
-                    intWord2 = InStr(v_Option, " /st")
-                    v_Week = Mid(v_Option, intWord1, intWord2 - intWord1)
-                    v_str = v_Week & "日"
-                    intWord1 = InStr(v_Option, "/st") + 4
-                    intWord2 = Len(v_Option)
-                    c_Time = Mid(v_Option, intWord1, intWord2 - intWord1 + 1)
-                    s_str = c_Time
-                    txtDetail.Text = "バックアップID　 " & vbTab & ": " & c_ID & vbCrLf &
-                                  "コピー元         " & vbTab & ": " & c_Src & vbCrLf &
-                                  "コピー先         " & vbTab & ": " & c_Dst & vbCrLf &
-                                  "バックアップ種別 " & vbTab & ": " & c_str & vbCrLf &
-                                  "実行日　 　　　　" & vbTab & ": " & v_str & vbCrLf &
-                                  "実行時刻　　　　 " & vbTab & ": " & s_str
+                    intNum = InStr(strOpt, "/d") + 3
+                    lngLast = InStr(strOpt, " /st")
+                    num = Mid(strOpt, intNum, lngLast - intNum)
+                    strTime = num & "日"
+                    intNum = InStr(strOpt, "/st") + 4
+                    lngLast = Len(strOpt)
+                    strTimeS = Mid(strOpt, intNum, lngLast - intNum + 1)
+                    txtDetail.Text = "バックアップID　 " & vbTab & ": " & strPID & vbCrLf &
+                                  "コピー元         " & vbTab & ": " & SRC & vbCrLf &
+                                  "コピー先         " & vbTab & ": " & DST & vbCrLf &
+                                  "バックアップ種別 " & vbTab & ": " & strTimeR & vbCrLf &
+                                  "実行日　 　　　　" & vbTab & ": " & strTime & vbCrLf &
+                                  "実行時刻　　　　 " & vbTab & ": " & strTimeS
             End Select
 
         End If
@@ -132,17 +130,17 @@ Partial Public Class frmMain
 
     Private Sub lvMrG_Click(sender As Object, e As EventArgs) Handles lvMrG.Click
         Dim lvItem As New ListViewItem
-        Dim intIndex, c_ID, v_str, c_str
+        Dim intIndex, strID, strSrc, strDst
 
         If lvMrG.SelectedItems.Count > 0 Then
             intIndex = lvMrG.SelectedItems.Item(0).Index
             lvItem = lvMrG.Items.Item(intIndex)
-            c_ID = lvItem.Text
-            v_str = lvItem.SubItems(1).Text
-            c_str = lvItem.SubItems(2).Text
-            txtDetail.Text = "バックアップID　 " & vbTab & ": " & c_ID & vbCrLf &
-                              "コピー元         " & vbTab & ": " & v_str & vbCrLf &
-                              "コピー先         " & vbTab & ": " & c_str
+            strID = lvItem.Text
+            strSrc = lvItem.SubItems(1).Text
+            strDst = lvItem.SubItems(2).Text
+            txtDetail.Text = "バックアップID　 " & vbTab & ": " & strID & vbCrLf &
+                              "コピー元         " & vbTab & ": " & strSrc & vbCrLf &
+                              "コピー先         " & vbTab & ": " & strDst
         End If
 
     End Sub
@@ -154,17 +152,17 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub lvMrG_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvMrG.SelectedIndexChanged
         Dim lvItem As New ListViewItem
-        Dim intIndex, c_ID, v_str, c_str
+        Dim intIndex, strID, strSrc, strDst
 
         If lvMrG.SelectedItems.Count > 0 Then
             intIndex = lvMrG.SelectedItems.Item(0).Index
             lvItem = lvMrG.Items.Item(intIndex)
-            c_ID = lvItem.Text
-            v_str = lvItem.SubItems(1).Text
-            c_str = lvItem.SubItems(2).Text
-            txtDetail.Text = "バックアップID　 " & vbTab & ": " & c_ID & vbCrLf &
-                              "コピー元         " & vbTab & ": " & v_str & vbCrLf &
-                              "コピー先         " & vbTab & ": " & c_str
+            strID = lvItem.Text
+            strSrc = lvItem.SubItems(1).Text
+            strDst = lvItem.SubItems(2).Text
+            txtDetail.Text = "バックアップID　 " & vbTab & ": " & strID & vbCrLf &
+                              "コピー元         " & vbTab & ": " & strSrc & vbCrLf &
+                              "コピー先         " & vbTab & ": " & strDst
         End If
 
     End Sub
