@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Text
-Imports System.Threading
 
 Partial Public Class frmMain
     Inherits Form
@@ -149,7 +148,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub btnPeriAdd_Click(sender As Object, e As EventArgs) Handles btnPeriAdd.Click
         Dim idInt, idNum As Object
-        Dim idStr As String
+        Dim strTaskName As String
         Dim dtPeri As New DataTable
 
         ' 定期バックアップのテーブルを取得
@@ -165,36 +164,36 @@ Partial Public Class frmMain
             idNum = dtPeri.Rows(idInt).Item("PID") + 1
         End If
         ' 新しいIDを定義
-        idStr = "pd" & idNum
+        strTaskName = "pd" & idNum
         ' スケジューラのオプションを定義
         strSche = ""
 
         If blnSetSchedule() = True Then
-            Dim objResult As StreamWriter
-            Dim sheduleResult As String
+            Dim sw As StreamWriter
+            Dim strOpt As String
 
-            Dim strSBFile As String = strAppPath + "\pd\" + idStr + ".bat"
+            Dim strSBFile As String = strAppPath + "\pd\" + strTaskName + ".bat"
             '１行ずつ書き込む
-            objResult = New StreamWriter(strSBFile, True, System.Text.Encoding.Default)
-            objResult.WriteLine(strRobo)
-            objResult.Close()
+            sw = New StreamWriter(strSBFile, True, System.Text.Encoding.Default)
+            sw.WriteLine(strRobo)
+            sw.Close()
 
             ' スケジュル登録
-            sheduleResult = strSche
+            strOpt = strSche
 
-            ' strSche held only the schedule options until here. They were copied to sheduleResult
+            ' strSche held only the schedule options until here. They were copied to strOpt
             ' first because this line replaces them with the whole command. The task has the same
             ' name as the batch file, e.g. pd6, and passes the bare number 6 to pd.vbs.
-            strSche = "schtasks /create /tn " & idStr & " /tr """ & strAppPath & "\pd\pd.vbs " & idNum & """" & " " & strSche
+            strSche = "schtasks /create /tn " & strTaskName & " /tr """ & strAppPath & "\pd\pd.vbs " & idNum & """" & " " & strSche
             ' Shell waits for cmd to finish, so the task exists before it is run.
             Shell("cmd /c " & strSche, AppWinStyle.Hide, True)
 
             ' This starts one run straight away instead of waiting for the first scheduled time.
-            strSche = "schtasks /run /tn " & idStr
+            strSche = "schtasks /run /tn " & strTaskName
             Shell("cmd /c " & strSche, AppWinStyle.Hide)
 
             '定期バックアップのテーブルを更新
-            strSQLPd.CommandText = "INSERT INTO PERIOD VALUES(" & idNum & ", True, '" & Replace(strSrc, "'", "''") & "', '" & Replace(strDst, "'", "''") & "', '" & Replace(strSC, "'", "''") & "', '" & Replace(sheduleResult, "'", "''") & "')"
+            strSQLPd.CommandText = "INSERT INTO PERIOD VALUES(" & idNum & ", True, '" & Replace(strSrc, "'", "''") & "', '" & Replace(strDst, "'", "''") & "', '" & Replace(strSC, "'", "''") & "', '" & Replace(strOpt, "'", "''") & "')"
             strSQLPd.ExecuteNonQuery()
 
             'リストビューを更新
@@ -218,14 +217,14 @@ Partial Public Class frmMain
             idStr = Liv.Text
 
             If blnSetSchedule() = True Then
-                Dim objResult As StreamWriter
-                Dim sheduleResult As String
+                Dim sw As StreamWriter
+                Dim strOpt As String
                 Dim strDelSC As String
-                Dim strSBFile2 As String
+                Dim strSBFile As String
 
                 ' スケジュルの更新
                 ' スケジュール削除
-                sheduleResult = strSche
+                strOpt = strSche
 
                 ' The list shows the bare PID, so "pd" is prefixed here to form the task name. The
                 ' task is deleted and re-created under the same name because its schedule options
@@ -239,19 +238,19 @@ Partial Public Class frmMain
                 Shell("cmd /c " & strSche, AppWinStyle.Hide)
 
                 'バッチファイルの更新
-                strSBFile2 = strAppPath + "\pd\pd" + idStr + ".bat"
+                strSBFile = strAppPath + "\pd\pd" + idStr + ".bat"
                 ' The writer below opens in append mode, so the old file must go first or the new
                 ' command would follow the old one. File.Delete does not throw when the file is
                 ' absent.
-                File.Delete(strSBFile2)
+                File.Delete(strSBFile)
 
                 '１行ずつ書き込む
-                objResult = New StreamWriter(strSBFile2, True, System.Text.Encoding.Default)
-                objResult.WriteLine(strRobo)
-                objResult.Close()
+                sw = New StreamWriter(strSBFile, True, System.Text.Encoding.Default)
+                sw.WriteLine(strRobo)
+                sw.Close()
 
                 '定期バックアップのテーブルを更新
-                strSQLPd.CommandText = "UPDATE PERIOD SET SRC_P = '" + Replace(strSrc, "'", "''") + "', DST_P = '" + Replace(strDst, "'", "''") + "', TYPE = '" + Replace(strSC, "'", "''") + "', OPT = '" + Replace(sheduleResult, "'", "''") + "' WHERE PID = " + idStr
+                strSQLPd.CommandText = "UPDATE PERIOD SET SRC_P = '" + Replace(strSrc, "'", "''") + "', DST_P = '" + Replace(strDst, "'", "''") + "', TYPE = '" + Replace(strSC, "'", "''") + "', OPT = '" + Replace(strOpt, "'", "''") + "' WHERE PID = " + idStr
                 strSQLPd.ExecuteNonQuery()
                 'リストビューを更新
                 UpdatePeriList()
@@ -340,9 +339,8 @@ Partial Public Class frmMain
     ''' This also fires when the selection empties, and then nothing is reset.
     ''' </summary>
     Private Sub lvPd_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvPd.SelectedIndexChanged
-        Dim idInt, str01Int, str02Int, strLen, strTime, idStr As Object
+        Dim idInt, intNum, strOpt, lngLast, strTime, idStr As Object
         Dim Liv As New ListViewItem
-        Dim srcAddress, dstAddress As String
         Dim dtPerioChange As New DataTable
 
         If lvPd.SelectedItems.Count > 0 Then
@@ -354,29 +352,26 @@ Partial Public Class frmMain
 
             idInt = lvPd.SelectedItems(0).Index
             Liv = lvPd.Items.Item(idInt)
-            srcAddress = Liv.SubItems(3).Text
-            dstAddress = Liv.SubItems(4).Text
-            txtPeriodSrc.Text = srcAddress
-            txtPeriodDest.Text = dstAddress
+            txtPeriodSrc.Text = Liv.SubItems(3).Text
+            txtPeriodDest.Text = Liv.SubItems(4).Text
 
             idStr = Liv.Text
             strSQLPd.CommandText = "SELECT * FROM PERIOD WHERE PID = " & idStr
             adpPd.Fill(dtPerioChange)
 
             ' Row 0 is used without a count check, so the selected PID must still exist in PERIOD.
-            str01Int = dtPerioChange.Rows(0).Item("TYPE")
-            str02Int = dtPerioChange.Rows(0).Item("OPT")
+            strOpt = dtPerioChange.Rows(0).Item("OPT")
 
-            Select Case str01Int
+            Select Case dtPerioChange.Rows(0).Item("TYPE")
                 Case "MINUTE"
                     rdHourly.Checked = True
 
                     ' The interval is everything from four characters after "/mo" to the end, so
                     ' /mo must be the last option. E.g. with "/mo" at position 12, the value
                     ' starts at 16.
-                    str01Int = InStr(str02Int, "/mo") + 4
-                    strLen = Len(str02Int)
-                    strTime = Mid(str02Int, str01Int, strLen - str01Int + 1)
+                    intNum = InStr(strOpt, "/mo") + 4
+                    lngLast = Len(strOpt)
+                    strTime = Mid(strOpt, intNum, lngLast - intNum + 1)
                     ' An interval not listed here leaves every interval button cleared.
                     Select Case strTime
                         Case 720
@@ -399,33 +394,33 @@ Partial Public Class frmMain
                     rdWeekly.Checked = True
 
                     ' Each day that OPT names is ticked.
-                    If InStr(str02Int, "SUN") > 0 Then
+                    If InStr(strOpt, "SUN") > 0 Then
                         ckSun.Checked = True
                     End If
-                    If InStr(str02Int, "MON") > 0 Then
+                    If InStr(strOpt, "MON") > 0 Then
                         ckMon.Checked = True
                     End If
-                    If InStr(str02Int, "TUE") > 0 Then
+                    If InStr(strOpt, "TUE") > 0 Then
                         ckTue.Checked = True
                     End If
-                    If InStr(str02Int, "WED") > 0 Then
+                    If InStr(strOpt, "WED") > 0 Then
                         ckWed.Checked = True
                     End If
-                    If InStr(str02Int, "THU") > 0 Then
+                    If InStr(strOpt, "THU") > 0 Then
                         ckThu.Checked = True
                     End If
-                    If InStr(str02Int, "FRI") > 0 Then
+                    If InStr(strOpt, "FRI") > 0 Then
                         ckFri.Checked = True
                     End If
-                    If InStr(str02Int, "SAT") > 0 Then
+                    If InStr(strOpt, "SAT") > 0 Then
                         ckSat.Checked = True
                     End If
 
                     ' The time runs from four characters after "/st" to the end, so /st must come
                     ' last.
-                    str01Int = InStr(str02Int, "/st") + 4
-                    strLen = Len(str02Int)
-                    strTime = Mid(str02Int, str01Int, strLen - str01Int + 1)
+                    intNum = InStr(strOpt, "/st") + 4
+                    lngLast = Len(strOpt)
+                    strTime = Mid(strOpt, intNum, lngLast - intNum + 1)
                     txtTime.Text = strTime
 
                 Case "MONTHLY"
@@ -433,9 +428,9 @@ Partial Public Class frmMain
 
                     ' The day starts three characters after "/d" and stops before " /st". E.g.
                     ' "/d" at 20 and " /st" at 25 give Mid(..., 23, 2), a two-digit day.
-                    str01Int = InStr(str02Int, "/d") + 3
-                    strLen = InStr(str02Int, " /st")
-                    strTime = Mid(str02Int, str01Int, strLen - str01Int)
+                    intNum = InStr(strOpt, "/d") + 3
+                    lngLast = InStr(strOpt, " /st")
+                    strTime = Mid(strOpt, intNum, lngLast - intNum)
                     Select Case strTime
                         Case 1
                             rd01.Checked = True
@@ -501,9 +496,9 @@ Partial Public Class frmMain
                             rd31.Checked = True
                     End Select
 
-                    str01Int = InStr(str02Int, "/st") + 4
-                    strLen = Len(str02Int)
-                    strTime = Mid(str02Int, str01Int, strLen - str01Int + 1)
+                    intNum = InStr(strOpt, "/st") + 4
+                    lngLast = Len(strOpt)
+                    strTime = Mid(strOpt, intNum, lngLast - intNum + 1)
                     txtTime.Text = strTime
 
             End Select
