@@ -4,16 +4,6 @@ Imports System.Data.OleDb
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    'Windows フォーム デザイナーで必要です。
-
-#Region "General Tasks"
-
-#End Region
-
-#Region "Periodical backup tasks"
-
-#End Region
-
 #Region "Realtime Mirroring Tasks"
     ''' <summary>
     ''' Checks the two text boxes and fills strSrc, strDst and strRobo for the caller. On any failed
@@ -198,7 +188,7 @@ Partial Public Class frmMain
                 "if %i% leq 58 goto :loop" & vbNewLine
 
             Dim strBat, w
-            strBat = strAppPath + "\mr\mr" + CStr(strID) + ".bat"
+            strBat = strAppPath + "\mr\mr" + strID + ".bat"
             ' The file is deleted first because the writer appends. Without this, the old loop
             ' would stay in the file ahead of the new one.
             File.Delete(strBat)
@@ -207,10 +197,10 @@ Partial Public Class frmMain
             w.Close()
 
             strSQLMr.CommandText = "UPDATE MIRROR SET SRC_M = ?, " + _
-                "DST_M = ? WHERE MID = " + CStr(strID)
+                "DST_M = ? WHERE MID = " + strID
             strSQLMr.Parameters.Clear()
-            strSQLMr.Parameters.AddWithValue("@SRC_M", CStr(strSrc))
-            strSQLMr.Parameters.AddWithValue("@DST_M", CStr(strDst))
+            strSQLMr.Parameters.AddWithValue("@SRC_M", strSrc)
+            strSQLMr.Parameters.AddWithValue("@DST_M", strDst)
             strSQLMr.ExecuteNonQuery()
             strSQLMr.Parameters.Clear()
 
@@ -240,13 +230,13 @@ Partial Public Class frmMain
             strSrc = lvix.SubItems(2).Text
             strDst = lvix.SubItems(3).Text
 
-            strSQLMr.CommandText = "DELETE FROM MIRROR WHERE MID = " + CStr(strID)
+            strSQLMr.CommandText = "DELETE FROM MIRROR WHERE MID = " + strID
             strSQLMr.ExecuteNonQuery()
 
-            strSheMr = "schtasks /delete /tn mr" + CStr(strID) + " /F"
+            strSheMr = "schtasks /delete /tn mr" + strID + " /F"
             Shell("cmd /c " + strSheMr, vbHide)
             ' File.Delete does not throw when the file is already gone.
-            File.Delete(strAppPath + "\mr\mr" + CStr(strID) + ".bat")
+            File.Delete(strAppPath + "\mr\mr" + strID + ".bat")
             Call UpdateMirrList()
 
             MsgBox(strSrc & "から" & strDst & "へのリアルタイム同期を削除しました。", MsgBoxStyle.Information)
@@ -270,26 +260,26 @@ Partial Public Class frmMain
 
             If lvix.SubItems(1).Text = "実行" Then
                 blnState = False
-                strSheB = "schtasks /change /tn mr" & CStr(strID) & " /disable"
+                strSheB = "schtasks /change /tn mr" & strID & " /disable"
                 Shell("cmd /c " & strSheB, vbHide)
                 ' This ends only the cmd.exe that runs this mirror's mr<ID>.bat, found by its command
                 ' line. The filter's doubled backslashes keep it from matching this command's own cmd.
-                strTask = "powershell -NoProfile -Command ""Get-CimInstance Win32_Process -Filter \""Name='cmd.exe' AND CommandLine LIKE '%\\mr\\mr" & CStr(strID) & ".bat%'\"" | Invoke-CimMethod -MethodName Terminate"""
+                strTask = "powershell -NoProfile -Command ""Get-CimInstance Win32_Process -Filter \""Name='cmd.exe' AND CommandLine LIKE '%\\mr\\mr" & strID & ".bat%'\"" | Invoke-CimMethod -MethodName Terminate"""
                 Shell("cmd /c " & strTask, vbHide)
                 MsgBox("リアルタイム同期を停止しました。", MsgBoxStyle.Information)
             Else
                 blnState = True
-                strSheB = "schtasks /change /tn mr" + CStr(strID) + " /enable"
+                strSheB = "schtasks /change /tn mr" + strID + " /enable"
                 ' Shell waits for the enable to finish, so the task is enabled before it is run.
                 Shell("cmd /c " & strSheB, vbHide, True)
                 ' Runs the task at once instead of waiting for the next minute.
-                strSheB = "schtasks /run /tn mr" + CStr(strID)
+                strSheB = "schtasks /run /tn mr" + strID
                 Shell("cmd /c " + strSheB, vbHide)
                 MsgBox("リアルタイム同期を再開しました。", MsgBoxStyle.Information)
             End If
 
             ' In VB, True * 1 is -1, so STATE_M is written as -1 or 0.
-            strSQLMr.CommandText = "UPDATE MIRROR SET STATE_M = " + CStr(blnState * 1) + " WHERE MID = " + CStr(strID)
+            strSQLMr.CommandText = "UPDATE MIRROR SET STATE_M = " + CStr(blnState * 1) + " WHERE MID = " + strID
             strSQLMr.ExecuteNonQuery()
 
             Call UpdateMirrList()
@@ -303,18 +293,15 @@ Partial Public Class frmMain
     ''' Copies the selected paths into the text boxes so that Modify starts from the current values.
     ''' </summary>
     Private Sub lvMr_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvMr.SelectedIndexChanged
-        Dim i, strSrc, strDst As Object
+        Dim i As Object
         Dim lvix As New ListViewItem
 
         If lvMr.SelectedItems.Count > 0 Then
             i = lvMr.SelectedItems(0).Index
             lvix = lvMr.Items.Item(i)
 
-            strSrc = lvix.SubItems(2).Text
-            strDst = lvix.SubItems(3).Text
-
-            txtMirrSrc.Text = strSrc
-            txtMirrDst.Text = strDst
+            txtMirrSrc.Text = lvix.SubItems(2).Text
+            txtMirrDst.Text = lvix.SubItems(3).Text
         End If
     End Sub
 #End Region
@@ -341,7 +328,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub ヘルプの表示ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ヘルプの表示ToolStripMenuItem.Click
-        Dim prcHelp As Process = Process.Start(AppDomain.CurrentDomain.BaseDirectory + "\help.pdf")
+        Process.Start(AppDomain.CurrentDomain.BaseDirectory + "\help.pdf")
     End Sub
 
     Private Sub ライセンス登録ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ライセンス登録ToolStripMenuItem.Click
