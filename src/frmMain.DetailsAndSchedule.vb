@@ -211,21 +211,19 @@ Partial Public Class frmMain
 
     Public Function blnExamTime(ByVal TimeText As String)
         blnExamTime = False
-        With TimeText
-            ' Only the shape is checked here: exactly 5 characters, digits at positions 1–2 and
-            ' 4–5, and ":" at position 3. "09:30" passes, and "9:30" fails on length. Each failure
-            ' shows its message here, so callers show none.
-            If Len(TimeText) = 5 Then
-                If IsNumeric(Mid(TimeText, 1, 2)) And IsNumeric(Mid(TimeText, 4, 2)) And (Mid(TimeText, 3, 1) = ":") Then
-                    '検証正常。
-                    blnExamTime = True
-                Else
-                    MsgBox("実行時刻は半角英数字で24時間、hh:mmの形式で入力してください。", MsgBoxStyle.Exclamation)
-                End If
+        ' Only the shape is checked here: exactly 5 characters, digits at positions 1–2 and
+        ' 4–5, and ":" at position 3. "09:30" passes, and "9:30" fails on length. Each failure
+        ' shows its message here, so callers show none.
+        If Len(TimeText) = 5 Then
+            If IsNumeric(Mid(TimeText, 1, 2)) And IsNumeric(Mid(TimeText, 4, 2)) And (Mid(TimeText, 3, 1) = ":") Then
+                '検証正常。
+                blnExamTime = True
             Else
                 MsgBox("実行時刻は半角英数字で24時間、hh:mmの形式で入力してください。", MsgBoxStyle.Exclamation)
             End If
-        End With
+        Else
+            MsgBox("実行時刻は半角英数字で24時間、hh:mmの形式で入力してください。", MsgBoxStyle.Exclamation)
+        End If
         Return blnExamTime
     End Function
 
